@@ -8,7 +8,7 @@ Public Class Form_MainTests
     ReadOnly Input As String = IO.Path.Combine(Dir, "in.avi")
     ReadOnly Main As New Form_Main
 
-    ' Mono's save dialog refuses to save while the folder that it opens in, the last one used or
+    ' Mono's file dialogs refuse a file while the folder that they open in, the last one used or
     ' else the desktop, is missing.
     Shared Sub New()
         Environment.SetEnvironmentVariable("XDG_DESKTOP_DIR", IO.Path.GetTempPath())
