@@ -97,7 +97,7 @@ Public Class Form_Main
                     }
         ' This returns as soon as ffmpeg starts, so encoding goes on after the form resets and its
         ' result is never checked.
-        System.Diagnostics.Process.Start(ffmpeg)
+        System.Diagnostics.Process.Start(ffmpeg)?.Dispose()
         Reset_Path()
     End Sub
 
