@@ -4,7 +4,7 @@ Public Class Form_Main
     Dim Bool_AutoOutput As Boolean = True
     Private Sub Form_Main_Load(sender As Object, e As EventArgs) Handles Me.Load
         Me.FormBorderStyle = FormBorderStyle.FixedSingle
-        Initial_SaveWindow()
+        Initial_Dialogs()
         Reset_Path()
     End Sub
     Private Sub Reset_Path()
@@ -23,7 +23,7 @@ Public Class Form_Main
         Button_Go.Enabled = True
         Button_Go.Text = "変換開始"
     End Sub
-    Private Sub Initial_SaveWindow()
+    Private Sub Initial_Dialogs()
         OpenDialog.Title = "変換したいファイルを指定してください"
         OpenDialog.RestoreDirectory = True
         OpenDialog.CheckPathExists = True
