@@ -67,7 +67,7 @@ Public Class Form_Main
         ' ffmpeg refuses -vf together with -filter_complex in one run, so the overlay is added
         ' only when no rotation is chosen. pronama.png is a relative path, resolved against the
         ' working directory.
-        If CheckBox_Watermark.Checked And (RadioButton_0.Checked) Then
+        If CheckBox_Watermark.Checked And RadioButton_0.Checked Then
             Arg &= "-i pronama.png -filter_complex overlay=0:0 "
         End If
 
